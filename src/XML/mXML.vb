@@ -48,11 +48,13 @@ Namespace XML
             Using namespaceReader = XmlReader.Create(inXMLFileName, readerSettings)
                 Try
                     ' MoveToContent reads up to the root element, so a validation error before it
-                    ' lands in the Catch below, which returns False with outMessage unchanged.
+                    ' lands in the Catch below, which returns False with that error in outMessage,
+                    ' after the schema error if there was one.
                     namespaceReader.MoveToContent()
                     xmlReaderNamespace = namespaceReader.NamespaceURI ' should get target namespace
                     namespaceReader.Close()
                 Catch ex As Exception
+                    outMessage = Trim(msg & " Error in function ValidateXML when reading file " & inXMLFileName & " up to its root element. Detailed error message: " & ex.Message)
                     Return False
                 End Try
             End Using
@@ -98,12 +100,13 @@ Namespace XML
         Public Function GetSchema(inFilePath As String, ByRef outSchema As XmlSchema, Optional ByRef outMessage As String = "") As Boolean
 
             Try
-                Dim schemaFile = New XmlTextReader(inFilePath)
-                ' With a null handler XmlSchema.Read throws on schema errors, so they reach the
-                ' Catch. outSchema is assigned only when reading succeeds.
-                outSchema = XmlSchema.Read(schemaFile, Nothing)  ' This should be true ONLY if reading works.
+                Using schemaFile = New XmlTextReader(inFilePath)
+                    ' With a null handler XmlSchema.Read throws on schema errors, so they reach the
+                    ' Catch. outSchema is assigned only when reading succeeds.
+                    outSchema = XmlSchema.Read(schemaFile, Nothing)  ' This should be true ONLY if reading works.
 
-                Return True
+                    Return True
+                End Using
             Catch ex As Exception
                 outMessage = "Unable to read or load schema file " & inFilePath & ". The schema file is possibly invalid." & vbNewLine & vbNewLine &
                  "Detailed error message: " & ex.Message
